@@ -21,7 +21,7 @@ Public Class frmBrowser
 #Region "記事読込完了通知イベントハンドラー設定"
         AddHandler Me.EV_記事読込完了通知, AddressOf Me.S_記事取得Webページ表示
 #End Region
-        WebBrowser1.Navigate("https://www.akahata-digital.press/article/index_onlytext")
+        WebBrowser1.Navigate(My.Settings.取得元URL & "/article/index_onlytext")
     End Sub
     Private Sub S_赤旗電子版取得_Main()
         Dim strHTML As New StringBuilder '記事HTML全体
@@ -90,7 +90,10 @@ Public Class frmBrowser
                 writer.Close()
             End If
         End Try
-        Process.Start(strPath)
+        Try
+            Process.Start(strPath)
+        Catch ex As Exception
+        End Try
         If bln一太郎Open Then
             If clsGlobal.blnChk一太郎 Then
                 Try
@@ -125,7 +128,7 @@ Public Class frmBrowser
         Dim li32検索文字列のIndex値 As Int32 = 0
         Dim li32検索文字列の長さ As Int32 = 0
         Dim str検索文字列 As String = ""
-        Dim strURL基本 As String = "https://www.akahata-digital.press"
+        Dim strURL基本 As String = My.Settings.取得元URL
         Dim str検索対象記事 As String = ""
         Dim str記事URL As String = ""
         Dim blnOK_NG As Boolean = True
@@ -173,7 +176,7 @@ Public Class frmBrowser
         Dim i32文字カウント As Int32 = str取得URL.LastIndexOf("/")
         ' The index page must run the setup before the event is raised, since the event reads the
         ' URL list and the count that setup resets.
-        If str取得URL = "https://www.akahata-digital.press/article/index_onlytext" Then
+        If str取得URL = My.Settings.取得元URL & "/article/index_onlytext" Then
             S_赤旗電子版取得_Main()
             RaiseEvent EV_記事読込完了通知()
         Else

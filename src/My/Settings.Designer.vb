@@ -55,6 +55,15 @@ Namespace My
                 Me("保存先path") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.akahata-digital.press")>  _
+        Public ReadOnly Property 取得元URL() As String
+            Get
+                Return CType(Me("取得元URL"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
