@@ -93,6 +93,7 @@ Partial Class frmMain
         '
         'Timer1
         '
+        Me.Timer1.Enabled = True
         Me.Timer1.Interval = 3600
         '
         'chk当日分のみ
