@@ -1,0 +1,59 @@
+Imports System.IO
+Imports System.Text
+
+Public Class FetchTests
+    Implements IDisposable
+
+    Private ReadOnly _site As New TestSite
+
+    <Fact>
+    Public Sub Fetch_WritesTodaysArticlesOnly()
+        Dim browser As New frmBrowser With {.bln当日分のみ取得 = True}
+        browser.Show()
+        TestSite.PumpUntilClosed(browser)
+        Dim text = File.ReadAllText(_site.OutputFile, Encoding.UTF8)
+        Assert.Contains("本文" & _site.Today & "0001", text)
+        Assert.Contains("本文" & _site.Today & "0002", text)
+        Assert.DoesNotContain("201901010003", text)
+        Assert.False(File.Exists(Path.Combine(_site.SaveFolder, "一太郎用赤旗電子の版" & _site.Today & "output.htm")))
+    End Sub
+
+    <Fact>
+    Public Sub Fetch_ForTheWordProcessorWritesShiftJisCopyAndOpensIt()
+        Dim opened As New StringWriter
+        Dim console = System.Console.Out
+        System.Console.SetOut(opened)
+        Try
+            Dim browser As New frmBrowser With {.bln一太郎Open = True}
+            browser.Show()
+            TestSite.PumpUntilClosed(browser)
+        Finally
+            System.Console.SetOut(console)
+        End Try
+        Dim copy = Path.Combine(_site.SaveFolder, "一太郎用赤旗電子の版" & _site.Today & "output.htm")
+        Assert.Equal(File.ReadAllText(_site.OutputFile, Encoding.UTF8), File.ReadAllText(copy, Encoding.GetEncoding(932)))
+        Assert.Contains("一太郎用赤旗電子の版" & _site.Today & "output.htm", opened.ToString())
+    End Sub
+
+    <Fact>
+    Public Sub F_記事ＵＲＬ取得_WithoutDateFilterKeepsEveryArticleLink()
+        Dim browser As New frmBrowser
+        Dim index = File.ReadAllText(Path.Combine(_site.Root, "article", "index_onlytext"))
+        Assert.Equal({My.Settings.取得元URL & "/article/article/" & _site.Today & "0001?onlytext=1",
+                      My.Settings.取得元URL & "/article/article/201901010003?onlytext=1",
+                      My.Settings.取得元URL & "/article/article/" & _site.Today & "0002?onlytext=1"},
+                     browser.F_記事ＵＲＬ取得(index))
+    End Sub
+
+    <Fact>
+    Public Sub Get記事本文取得_CutsFromHeadingToShareBarElseEmpty()
+        Assert.Equal("<h1>見出し</h1><p>本文</p>",
+                     clsGlobal.Get記事本文取得("<html><H1>見出し</H1><p>本文</p><div id=""article_sns""></div>"))
+        Assert.Equal("", clsGlobal.Get記事本文取得("<html><h1>504 Gateway Timeout</h1><div id=""article_sns""></div>"))
+        Assert.Equal("", clsGlobal.Get記事本文取得("<html><p>本文</p><div id=""article_sns""></div>"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _site.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,43 @@
+Public Class StartTests
+    Implements IDisposable
+
+    Private ReadOnly _site As New TestSite
+
+    <Fact>
+    Public Sub Start_ShowsSaveFolderAndEnablesWordProcessorBox()
+        Dim main As New frmMain
+        main.Show()
+        Assert.Equal(_site.SaveFolder & "\", main.lblFilePath.Text)
+        ' JXW.application answers through the stand-in beside the tests.
+        Assert.True(main.chkOpen一太郎.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub PickedFolder_BecomesTheSaveFolderWithTrailingBackslash()
+        Dim main As New frmMain
+        main.Show()
+        main.FolderBrowserDialog1.SelectedPath = _site.Root
+        ' Answers the folder dialog with its OK button once it is open.
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each ok In Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of Button)).Where(Function(b) b.Text = "OK").ToList()
+                                        answer.Stop()
+                                        ok.PerformClick()
+                                    Next
+                                End Sub
+        answer.Start()
+        main.btn保存先選択.PerformClick()
+        Assert.Equal(_site.Root & "\", main.lblFilePath.Text)
+        Assert.Equal(_site.Root & "\", My.Settings.保存先path)
+    End Sub
+
+    <Fact>
+    Public Sub Start_RunsTheDailyFetchTimer()
+        Dim main As New frmMain
+        Assert.True(main.Timer1.Enabled)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _site.Dispose()
+    End Sub
+End Class
