@@ -73,13 +73,9 @@ Namespace Mono.WebKit
             ElseIf name = "get_OuterHTML" Then
                 result = _state.Html
             ElseIf name.StartsWith("add_") Then
-                SyncLock _state.Handlers
-                    _state.Handlers(name.Substring(4)) = [Delegate].Combine(Handler(name.Substring(4)), CType(methodCall.GetArg(0), [Delegate]))
-                End SyncLock
+                _state.Handlers(name.Substring(4)) = [Delegate].Combine(Handler(name.Substring(4)), CType(methodCall.GetArg(0), [Delegate]))
             ElseIf name.StartsWith("remove_") Then
-                SyncLock _state.Handlers
-                    _state.Handlers(name.Substring(7)) = [Delegate].Remove(Handler(name.Substring(7)), CType(methodCall.GetArg(0), [Delegate]))
-                End SyncLock
+                _state.Handlers(name.Substring(7)) = [Delegate].Remove(Handler(name.Substring(7)), CType(methodCall.GetArg(0), [Delegate]))
             ElseIf method.ReturnType.IsValueType AndAlso method.ReturnType IsNot GetType(Void) Then
                 result = Activator.CreateInstance(method.ReturnType)
             End If
@@ -109,16 +105,16 @@ Namespace Mono.WebKit
                     End Using
                 End If
             End Try
-            Dim context = If(SynchronizationContext.Current, New SynchronizationContext)
-            context.Post(Sub()
-                             _state.Url = url
-                             _state.Html = html
-                             Dim finished = Handler("LoadFinished")
-                             If finished IsNot Nothing Then
-                                 Dim argsType = finished.Method.GetParameters()(1).ParameterType
-                                 finished.DynamicInvoke(GetTransparentProxy(), Activator.CreateInstance(argsType, url))
-                             End If
-                         End Sub, Nothing)
+            SynchronizationContext.Current.Post(
+                Sub()
+                    _state.Url = url
+                    _state.Html = html
+                    Dim finished = Handler("LoadFinished")
+                    If finished IsNot Nothing Then
+                        Dim argsType = finished.Method.GetParameters()(1).ParameterType
+                        finished.DynamicInvoke(GetTransparentProxy(), Activator.CreateInstance(argsType, url))
+                    End If
+                End Sub, Nothing)
         End Sub
     End Class
 End Namespace
