@@ -33,8 +33,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub Start_RunsTheDailyFetchTimer()
-        Dim main As New frmMain
-        Assert.True(main.Timer1.Enabled)
+        Using main As New frmMain
+            Assert.True(main.Timer1.Enabled)
+        End Using
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

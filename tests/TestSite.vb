@@ -27,6 +27,8 @@ Public Class TestSite
         My.Settings("取得元URL") = New Uri(Root).AbsoluteUri
         ' As the program keeps it: the picked folder with a trailing backslash.
         clsGlobal.File保存パス = SaveFolder & "\"
+        ' Today's automatic fetch counts as done, so that no frmMain a test shows fetches by itself.
+        clsGlobal.i32LastGetDay = Date.Today.Day
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
     End Sub
 
