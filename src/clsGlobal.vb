@@ -31,20 +31,21 @@ Public Class clsGlobal
         Dim textLen As Integer = 0
         Dim idx1 As Integer = 0
         Dim ret As String = ""
-        ' The lowercased copy is both searched and returned, so the body comes back in lower case.
+        ' The lowercased copy is searched; the body is cut from the text as given.
         strDocument = strDocumentText.ToLower
         ' A gateway-timeout page yields an empty string.
         If strDocument.IndexOf("gateway timeout") = -1 Then
 
             idx1 = strDocument.IndexOf("<h1>")
             ' Length stops 9 characters before the last "article_sns"; e.g. "<h1>" at 100 and
-            ' "article_sns" at 500 give 391 characters, indices 100 to 490.
+            ' "article_sns" at 500 give 391 characters, indices 100 to 490. Without one after the
+            ' heading, as on a server's error page, the result is empty.
             textLen = strDocument.LastIndexOf("article_sns") - 9 - idx1
 
-            If idx1 = -1 Then
+            If idx1 = -1 OrElse textLen < 0 Then
                 ret = ""
             Else
-                ret = strDocument.Substring(idx1, textLen)
+                ret = strDocumentText.Substring(idx1, textLen)
             End If
         End If
         Get記事本文取得 = ret

@@ -47,8 +47,9 @@ Public Class FetchTests
 
     <Fact>
     Public Sub Get記事本文取得_CutsFromHeadingToShareBarElseEmpty()
-        Assert.Equal("<h1>見出し</h1><p>本文</p>",
+        Assert.Equal("<H1>見出し</H1><p>本文</p>",
                      clsGlobal.Get記事本文取得("<html><H1>見出し</H1><p>本文</p><div id=""article_sns""></div>"))
+        Assert.Equal("", clsGlobal.Get記事本文取得("<html><h1>502 Bad Gateway</h1><hr>nginx</html>"))
         Assert.Equal("", clsGlobal.Get記事本文取得("<html><h1>504 Gateway Timeout</h1><div id=""article_sns""></div>"))
         Assert.Equal("", clsGlobal.Get記事本文取得("<html><p>本文</p><div id=""article_sns""></div>"))
     End Sub
