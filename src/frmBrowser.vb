@@ -85,6 +85,7 @@ Public Class frmBrowser
             writer = New IO.StreamWriter(strPath & strFilename, True, System.Text.Encoding.UTF8)
             writer.Write(_txtbldOutPut.ToString)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         Finally
             If Not IsNothing(writer) Then
                 writer.Close()
@@ -102,7 +103,7 @@ Public Class frmBrowser
                         writer = New IO.StreamWriter(strPath & "一太郎用" & strFilename, True, System.Text.Encoding.GetEncoding(932))
                         writer.Write(_txtbldOutPut.ToString)
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                     Finally
                         If Not IsNothing(writer) Then
                             writer.Close()
@@ -174,6 +175,8 @@ Public Class frmBrowser
     Private Sub WebBrowser1_DocumentCompleted(sender As System.Object, e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         Dim str取得URL As String = (WebBrowser1.Url.ToString)
         Dim i32文字カウント As Int32 = str取得URL.LastIndexOf("/")
+        ' A page with frames completes once for each frame; only its own completion is taken.
+        If e.Url <> WebBrowser1.Url Then Exit Sub
         ' The index page must run the setup before the event is raised, since the event reads the
         ' URL list and the count that setup resets.
         If str取得URL = My.Settings.取得元URL & "/article/index_onlytext" Then

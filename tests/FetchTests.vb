@@ -36,6 +36,17 @@ Public Class FetchTests
     End Sub
 
     <Fact>
+    Public Sub Fetch_IntoAFolderThatCannotBeMadeSaysSo()
+        File.WriteAllText(Path.Combine(_site.Root, "file"), "")
+        clsGlobal.File保存パス = Path.Combine(_site.Root, "file") & "\"
+        _site.AnswerOk()
+        Dim browser As New frmBrowser
+        browser.Show()
+        TestSite.PumpUntilClosed(browser)
+        Assert.True(_site.Answered, "no message told that the file was not written")
+    End Sub
+
+    <Fact>
     Public Sub F_記事ＵＲＬ取得_WithoutDateFilterKeepsEveryArticleLink()
         Dim browser As New frmBrowser
         Dim index = File.ReadAllText(Path.Combine(_site.Root, "article", "index_onlytext"))

@@ -17,15 +17,7 @@ Public Class StartTests
         Dim main As New frmMain
         main.Show()
         main.FolderBrowserDialog1.SelectedPath = _site.Root
-        ' Answers the folder dialog with its OK button once it is open.
-        Dim answer As New Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    For Each ok In Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of Button)).Where(Function(b) b.Text = "OK").ToList()
-                                        answer.Stop()
-                                        ok.PerformClick()
-                                    Next
-                                End Sub
-        answer.Start()
+        _site.AnswerOk()
         main.btn保存先選択.PerformClick()
         Assert.Equal(_site.Root & "\", main.lblFilePath.Text)
         Assert.Equal(_site.Root & "\", My.Settings.保存先path)

@@ -38,6 +38,21 @@ Public Class TestSite
         End Get
     End Property
 
+    Public Answered As Boolean
+
+    ''' <summary>Clicks the OK button of the next dialog that the program opens.</summary>
+    Public Sub AnswerOk()
+        Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each ok In Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of Button)).Where(Function(b) b.Text = "OK").ToList()
+                                        answer.Stop()
+                                        Answered = True
+                                        ok.PerformClick()
+                                    Next
+                                End Sub
+        answer.Start()
+    End Sub
+
     ''' <summary>Runs the message loop until the form has closed itself.</summary>
     Public Shared Sub PumpUntilClosed(form As Form)
         Dim limit = Date.Now.AddSeconds(30)
