@@ -47,6 +47,19 @@ Public Class FetchTests
     End Sub
 
     <Fact>
+    Public Sub ArticleWindow_AddsTheBodyOrEmptyAndClosesItself()
+        File.WriteAllText(Path.Combine(_site.Root, "article", "article", "nohead"), "<html><p>本文</p></html>")
+        clsGlobal.listTxtKiji記事本文全文.Clear()
+        For Each id In {_site.Today & "0001", "nohead"}
+            Dim window As New frmBrowser記事本文(My.Settings.取得元URL & "/article/article/" & id)
+            window.Show()
+            TestSite.PumpUntilClosed(window)
+        Next
+        Assert.Contains("本文" & _site.Today & "0001", clsGlobal.listTxtKiji記事本文全文(0))
+        Assert.Equal("", clsGlobal.listTxtKiji記事本文全文(1))
+    End Sub
+
+    <Fact>
     Public Sub F_記事ＵＲＬ取得_WithoutDateFilterKeepsEveryArticleLink()
         Dim browser As New frmBrowser
         Dim index = File.ReadAllText(Path.Combine(_site.Root, "article", "index_onlytext"))
