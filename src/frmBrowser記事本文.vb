@@ -37,7 +37,7 @@ Public Class frmBrowser記事本文
     ''' <summary>
     ''' Each instance adds one body to the shared list, then closes itself.
     ''' </summary>
-    Private Sub WebBrowser記事本文_DocumentCompleted_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser記事本文.DocumentCompleted
+    Private Sub WebBrowser記事本文_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser記事本文.DocumentCompleted
         ' A page with frames completes once for each frame; only its own completion is taken.
         If e.Url <> Me.WebBrowser記事本文.Url Then Exit Sub
         Me.Text = Me.WebBrowser記事本文.DocumentTitle

@@ -47,12 +47,12 @@ Public Class frmMain
     Private Sub btnTest_Click(sender As Object, e As EventArgs) Handles btnTest.Click
 
 
-        Dim dtm As Object = clsGlobal.Create一太郎OCX()
+        Dim obj一太郎 As Object = clsGlobal.Create一太郎OCX()
 
         Dim Path As String = "C:\Users\user01\Google ドライブ\党関係\赤旗クリップ\"
-        Dim fw As String = "赤旗電子の版20181122output.htm"
+        Dim strFilename As String = "赤旗電子の版20181122output.htm"
 
-        dtm.documents.open(Path & fw)
+        obj一太郎.documents.open(Path & strFilename)
 
 
     End Sub
@@ -66,7 +66,7 @@ Public Class frmMain
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
 
-        Dim i32 As Integer = Today.Day
+        Dim i32Today As Integer = Today.Day
 
         ' Hour > 6 means the automatic fetch starts only from 7:00 onward.
         If Now.Hour > 6 Then
@@ -74,9 +74,9 @@ Public Class frmMain
             ' Only the day of the month is stored, so this fetches once per date. It is marked
             ' done as soon as the browser window is shown, because Show does not wait for the
             ' fetch.
-            If (clsGlobal.i32LastGetDay <> i32) Then
+            If (clsGlobal.i32LastGetDay <> i32Today) Then
                 S_Web取得()
-                clsGlobal.i32LastGetDay = i32
+                clsGlobal.i32LastGetDay = i32Today
 
             End If
 
