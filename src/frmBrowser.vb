@@ -24,7 +24,6 @@ Public Class frmBrowser
         WebBrowser1.Navigate(My.Settings.取得元URL & "/article/index_onlytext")
     End Sub
     Private Sub S_赤旗電子版取得_Main()
-        Dim strHTML As New StringBuilder '記事HTML全体
         Dim strInnerHTML As String = ""
         strInnerHTML = WebBrowser1.DocumentText
         _list記事URL = F_記事ＵＲＬ取得(strInnerHTML, bln当日分のみ取得)
@@ -122,18 +121,15 @@ Public Class frmBrowser
         Return F_記事ＵＲＬ取得(strHTMLSource, False)
     End Function
     Public Overloads Function F_記事ＵＲＬ取得(ByVal strHTMLSource As String, bln当日分のみ As Boolean) As List(Of String)
-        'STEP１：記事ＵＲＬ一覧を取得する。
+        '記事ＵＲＬ一覧を取得する。
         Dim list記事ＵＲＬ一覧 As New List(Of String)
         Dim li32HTMLSourceの処理ポインター As Int32 = 0
-        Dim li32Kijiの検索開始位置 As Int32 = 0
         Dim li32検索文字列のIndex値 As Int32 = 0
         Dim li32検索文字列の長さ As Int32 = 0
-        Dim str検索文字列 As String = ""
         Dim strURL基本 As String = My.Settings.取得元URL
         Dim str検索対象記事 As String = ""
         Dim str記事URL As String = ""
         Dim blnOK_NG As Boolean = True
-#Region "STEP1"
         li32HTMLSourceの処理ポインター = 0
         While li32HTMLSourceの処理ポインター < strHTMLSource.Length
 #Region "出現するなら、個々の記事のURLを切出"
@@ -165,7 +161,6 @@ Public Class frmBrowser
             li32HTMLSourceの処理ポインター = li32検索文字列のIndex値 + 18
 
         End While
-#End Region
         Me.lbl記事件数.Text = list記事ＵＲＬ一覧.Count.ToString
         Me.Refresh()
 
@@ -173,8 +168,7 @@ Public Class frmBrowser
 
     End Function
     Private Sub WebBrowser1_DocumentCompleted(sender As System.Object, e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
-        Dim str取得URL As String = (WebBrowser1.Url.ToString)
-        Dim i32文字カウント As Int32 = str取得URL.LastIndexOf("/")
+        Dim str取得URL As String = WebBrowser1.Url.ToString
         ' A page with frames completes once for each frame; only its own completion is taken.
         If e.Url <> WebBrowser1.Url Then Exit Sub
         ' The index page must run the setup before the event is raised, since the event reads the
