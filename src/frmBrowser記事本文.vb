@@ -14,7 +14,8 @@ Public Class frmBrowser記事本文
     End Sub
     ''' <summary>
     ''' Returns the text from the first "&lt;h1&gt;" up to, not including, the last "&lt;/p&gt;",
-    ''' either in any case; with these at 40 and 540 that is 500 characters. Without them, empty.
+    ''' each found in any letter case; with these at 40 and 540 that is 500 characters. Without
+    ''' them, empty.
     ''' </summary>
     Public Function Get記事本文取得() As String
         Dim i32開始位置 As Int32 = 0
